@@ -365,7 +365,6 @@ Partial Class MainWindow
         FormBorderStyle = FormBorderStyle.None
         Icon = CType(resources.GetObject("$this.Icon"), Icon)
         MaximizeBox = False
-        MdiChildrenMinimizedAnchorBottom = False
         MinimizeBox = False
         Name = "MainWindow"
         ShowIcon = False

@@ -144,7 +144,6 @@ Partial Class VersionWindow
         Controls.Add(ButtonClose)
         FormBorderStyle = FormBorderStyle.FixedSingle
         MaximizeBox = False
-        MdiChildrenMinimizedAnchorBottom = False
         MinimizeBox = False
         Name = "VersionWindow"
         ShowInTaskbar = False

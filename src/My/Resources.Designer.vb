@@ -1,0 +1,32 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace My.Resources
+    
+    '<summary>
+    '  A strongly typed resource class for looking up the images in Resources.resx.
+    '</summary>
+    <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+     Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute(),  _
+     Global.Microsoft.VisualBasic.HideModuleNameAttribute()>  _
+    Friend Module Resources
+        
+        Private resourceMan As Global.System.Resources.ResourceManager
+        
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("FXClock.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+        
+        Friend ReadOnly Property FXCicon() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("FXCicon"), System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
