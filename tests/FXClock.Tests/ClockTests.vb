@@ -79,7 +79,7 @@ Public Class ClockTests
     Public Sub ColorPickedWithOkIsAppliedAndSavedAndCancelChangesNothing()
         Dim window As MainWindow = Open()
         Dim picked As Color
-        WhenDialogOpens(Sub(dialog) picked = PickSwatch(dialog, "Cancel"))
+        WhenDialogOpens(Sub(dialog) PickSwatch(dialog, "Cancel"))
         window.TsmiColorBack.PerformClick()
         Assert.Equal(Color.Black.ToArgb(), window.BackColor.ToArgb())
         Assert.Equal("#000000", FXClock.My.Settings.ColorBack)
