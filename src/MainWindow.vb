@@ -45,6 +45,7 @@ Public Class MainWindow
     Private Sub TsmiVersion_Click(sender As Object, e As EventArgs) Handles TsmiVersion.Click
         Dim aboutWindow As VersionWindow = New VersionWindow
         aboutWindow.ShowDialog()
+        aboutWindow.Dispose()
     End Sub
 #End Region
 
@@ -58,6 +59,8 @@ Public Class MainWindow
 
 #Region "表示"
     Private Sub ShowCurrent()
+        ' Reads the clock once, so the labels below all show the same moment.
+        Dim Now As Date = DateAndTime.Now
         DrawCircle(PictureBox1, MODE_TYPE.M5, TsmiColor5M.BackColor, TsmiColor5M.ForeColor)
         DrawCircle(PictureBox2, MODE_TYPE.M15, TsmiColor15M.BackColor, TsmiColor15M.ForeColor)
         DrawCircle(PictureBox3, MODE_TYPE.H1, TsmiColor1H.BackColor, TsmiColor1H.ForeColor)
@@ -85,6 +88,9 @@ Public Class MainWindow
         Dim g As Graphics
         Dim fontNormal As Font, fontLarge As Font, fontSmall As Font
         Dim penDummy As Pen, penBorder As Pen
+        Dim brushFore As SolidBrush
+        ' Reads the clock once, so the hour, minute and second below all come from the same moment.
+        Dim Now As Date = DateAndTime.Now
 
         Select Case mode
             Case MODE_TYPE.M5
@@ -180,6 +186,7 @@ Public Class MainWindow
         fontNormal = New Font(Me.Font.Name, 9, FontStyle.Bold)
         fontLarge = New Font(Me.Font.Name, 20, FontStyle.Bold)
         fontSmall = New Font(Me.Font.Name, 8, FontStyle.Bold)
+        brushFore = New SolidBrush(Me.ForeColor)
         penDummy = New Pen(DummyColor, 10)
         ' The track starts at -60 degrees and sweeps 300 degrees clockwise. This leaves a
         ' 60-degree gap at the top, where the title is drawn at y = 4.
@@ -192,14 +199,25 @@ Public Class MainWindow
         ' During the last 9 seconds, only the large single-digit count is shown, and the hour and
         ' minute text are dropped.
         If remain < 10 Then
-            g.DrawString(remain.ToString(), fontLarge, New SolidBrush(Me.ForeColor), 27, 23)
+            g.DrawString(remain.ToString(), fontLarge, brushFore, 27, 23)
         Else
-            g.DrawString(textHour, fontNormal, New SolidBrush(Me.ForeColor), 30, 20)
-            g.DrawString(textTime, fontNormal, New SolidBrush(Me.ForeColor), 20, 37)
+            g.DrawString(textHour, fontNormal, brushFore, 30, 20)
+            g.DrawString(textTime, fontNormal, brushFore, 20, 37)
         End If
-        g.DrawString(textTitle, fontSmall, New SolidBrush(Me.ForeColor), 26 + titleOffset, 4)
+        g.DrawString(textTitle, fontSmall, brushFore, 26 + titleOffset, 4)
         g.Dispose()
+        fontNormal.Dispose()
+        fontLarge.Dispose()
+        fontSmall.Dispose()
+        penDummy.Dispose()
+        penBorder.Dispose()
+        brushFore.Dispose()
+        ' Releases the bitmap of the previous draw once the new one is shown.
+        Dim previous As Image = target.Image
         target.Image = bmp
+        If previous IsNot Nothing Then
+            previous.Dispose()
+        End If
     End Sub
 #End Region
 
