@@ -251,8 +251,7 @@ Public Class MainWindow
 
     Private Sub Window_MouseDown(sender As Object, e As MouseEventArgs)
         If e.Button = MouseButtons.Right Then
-            Dim pos As Point = Cursor.Position
-            ContextMenuStrip1.Show(pos)
+            ContextMenuStrip1.Show(Cursor.Position)
         End If
     End Sub
 
@@ -269,7 +268,7 @@ Public Class MainWindow
         dialog.AllowFullOpen = True
         dialog.SolidColorOnly = True
         ' Offers the seven colors currently in use as custom colors in the dialog.
-        dialog.CustomColors = New Integer() {convertRGBtoIntegert(TsmiColorBack.BackColor), convertRGBtoIntegert(TsmiColorFore.BackColor), convertRGBtoIntegert(TsmiColorChart.BackColor), convertRGBtoIntegert(TsmiColor5M.BackColor), convertRGBtoIntegert(TsmiColor15M.BackColor), convertRGBtoIntegert(TsmiColor1H.BackColor), convertRGBtoIntegert(TsmiColor4H.BackColor)}
+        dialog.CustomColors = New Integer() {convertRGBtoInteger(TsmiColorBack.BackColor), convertRGBtoInteger(TsmiColorFore.BackColor), convertRGBtoInteger(TsmiColorChart.BackColor), convertRGBtoInteger(TsmiColor5M.BackColor), convertRGBtoInteger(TsmiColor15M.BackColor), convertRGBtoInteger(TsmiColor1H.BackColor), convertRGBtoInteger(TsmiColor4H.BackColor)}
         If dialog.ShowDialog() = DialogResult.OK Then
             item.BackColor = dialog.Color
             Select Case item.Name
@@ -393,7 +392,7 @@ Public Class MainWindow
     ''' ColorDialog.CustomColors expects the blue byte highest. The string is therefore reordered,
     ''' so "#112233" becomes "&amp;h332211". The largest value, &amp;hFFFFFF, fits in an Integer.
     ''' </summary>
-    Private Function convertRGBtoIntegert(value As Color) As Integer
+    Private Function convertRGBtoInteger(value As Color) As Integer
         Dim text As String = convertRGBtoHTML(value)
         text = Replace(text, "#", "&h")
         text = Mid(text, 1, 2) & Mid(text, 7, 2) & Mid(text, 5, 2) & Mid(text, 3, 2)
